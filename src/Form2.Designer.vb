@@ -11,7 +11,7 @@ Partial Class Form2
         '
         'Form2
         '
-        Me.ClientSize = New System.Drawing.Size(184, 161)
+        Me.Size = New System.Drawing.Size(200, 200)
         Me.Name = "Form2"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Form2"

@@ -29,6 +29,11 @@ Public Class JobTests
         Return icon.ContextMenuStrip.Items(name)
     End Function
 
+    ' Raises an event as its control does, through the control's own On... method.
+    Private Shared Sub Raise(target As Object, method As String, e As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
+    End Sub
+
     <Fact>
     Public Sub StartPlacesTheIconAndForm5AndAnnounces()
         Dim bounds = Screen.PrimaryScreen.Bounds
@@ -41,5 +46,121 @@ Public Class JobTests
         Assert.Equal(icon.Left, form5.Left)
         Assert.Equal(CInt(icon.Top - 1.5 * icon.Height), form5.Top)
         Assert.Equal({"this is the start program"}, Said())
+    End Sub
+
+    <Fact>
+    Public Sub DragKeepsTheGrabOffsetUntilTheButtonIsUp()
+        Dim picture = icon.Controls("PictureBox1")
+        Dim mouse As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+        Cursor.Position = New Point(icon.Left + 20, icon.Top + 10)
+        Raise(picture, "OnMouseDown", mouse)
+        Cursor.Position = New Point(300, 400)
+        Raise(picture, "OnMouseMove", mouse)
+        Assert.Equal(New Point(280, 390), icon.Location)
+        Raise(picture, "OnMouseUp", mouse)
+        Cursor.Position = New Point(500, 500)
+        Raise(picture, "OnMouseMove", mouse)
+        Assert.Equal(New Point(280, 390), icon.Location)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickHidesTheIconAndShowsItAgain()
+        Dim shown As New List(Of Boolean)
+        AddHandler icon.VisibleChanged, Sub() shown.Add(icon.Visible)
+        Raise(icon.Controls("PictureBox1"), "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal({False, True}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub ControlPanelRunsItsProgramAndAnnounces()
+        Item("ControlPanelToolStripMenuItem").PerformClick()
+        Assert.Equal({"this is the start program", "control panel"}, Said())
+    End Sub
+
+    <Fact>
+    Public Sub PersonalFoldersAreTheUsersOwn()
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), icon.UserPath)
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), icon.DocumentsPath)
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyPictures), icon.PicturesPath)
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyMusic), icon.MusicPath)
+    End Sub
+
+    ' Hovers over My Browser with the given HTTP open command in the registry (Nothing: no key), then
+    ' puts back what was there. Returns the item's tooltip.
+    Private Function HoverWith(command As String) As String
+        Const key = "HKEY_CLASSES_ROOT\HTTP\shell\open\command"
+        Dim before = Registry.GetValue(key, "", Nothing)
+        Try
+            Registry.ClassesRoot.DeleteSubKey("HTTP\shell\open\command", False)
+            If command IsNot Nothing Then Registry.SetValue(key, "", command)
+            Raise(Item("MyBrowserMenuItem"), "OnMouseHover", EventArgs.Empty)
+            Return Item("MyBrowserMenuItem").ToolTipText
+        Finally
+            Registry.ClassesRoot.DeleteSubKey("HTTP\shell\open\command", False)
+            If before IsNot Nothing Then Registry.SetValue(key, "", before)
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub MyBrowserHoverNamesTheDefaultBrowser()
+        Assert.Equal("Mozilla Firefox", HoverWith("""C:\Program Files\Mozilla Firefox\firefox.exe"" -osint -url ""%1"""))
+        Assert.Equal("Internet Explorer", HoverWith("""C:\Program Files\Other\other.exe"" ""%1"""))
+        Assert.Equal("Internet Explorer", HoverWith(Nothing))
+        Assert.Equal({"this is the start program", "mow zilla firefox", "Internet Explorer", "Internet Explorer"}, Said())
+    End Sub
+
+    <Fact>
+    Public Sub MyBrowserClickAnnounces()
+        Item("MyBrowserMenuItem").PerformClick()
+        Assert.Equal({"this is the start program", "my browser"}, Said())
+    End Sub
+
+    <Fact>
+    Public Sub MyNotesCreatesTheNotesOnceAndAnnounces()
+        Dim documents = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim notes = Path.Combine(documents, "Start", "myNotes.txt")
+        icon.DocumentsPath = documents
+        Try
+            Item("MyNotesToolStripMenuItem").PerformClick()
+            Assert.Equal("Any text you want!" & Environment.NewLine, File.ReadAllText(notes))
+            File.WriteAllText(notes, "mine")
+            Item("MyNotesToolStripMenuItem").PerformClick()
+            Assert.Equal("mine", File.ReadAllText(notes))
+            Assert.Equal({"this is the start program", "my notes", "my notes"}, Said())
+        Finally
+            Directory.Delete(documents, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HideSendsTheIconToTheTrayAndATrayClickBringsItBack()
+        Item("HideMenuItem").PerformClick()
+        Assert.False(icon.Visible)
+        Assert.Equal("the start icon is now hiding in the notification area, lower, right hand corner of the screen", Said().Last())
+        Raise(GetType(Start.Form1).GetProperty("NotifyIcon1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(icon), "OnClick", EventArgs.Empty)
+        Assert.True(icon.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TextShowsForm2BelowLeftOfTheIconThenHidesIt()
+        Dim label = icon.Controls("lblText")
+        Raise(label, "OnClick", EventArgs.Empty)
+        Dim form2 = Application.OpenForms.OfType(Of Start.Form2)().Single()
+        Assert.True(form2.Visible)
+        Assert.Equal(CInt(icon.Left - 0.85 * form2.Width), form2.Left)
+        Assert.Equal(CInt(icon.Top + 1.1 * icon.Height), form2.Top)
+        Raise(label, "OnClick", EventArgs.Empty)
+        Assert.False(form2.Visible)
+        Assert.Equal({"this is the start program", "text", "text"}, Said())
+        Raise(label, "OnMouseHover", EventArgs.Empty)
+        Assert.Equal(Cursors.Hand, label.Cursor)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesEveryForm()
+        Raise(icon.Controls("lblText"), "OnClick", EventArgs.Empty)
+        Item("ExitProgramToolStripMenuItem").PerformClick()
+        Assert.True(icon.IsDisposed)
+        Assert.Empty(Application.OpenForms)
     End Sub
 End Class
