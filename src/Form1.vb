@@ -94,10 +94,11 @@ Public Class Form1
     Sub Desktop()
         On Error Resume Next
         Me.Hide()
-        ' Presses the left Windows key with a second key, then releases the Windows key. The icon
+        ' Presses the left Windows key with a second key, then releases the two keys. The icon
         ' hides first, and PictureBox1_DoubleClick shows it again afterwards.
         keybd_event(VK_LWIN, 0, 0, 0)
         keybd_event(77, 0, 0, 0)
+        keybd_event(77, 0, KEYEVENTF_KEYUP, 0)
         keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0)
     End Sub
 
@@ -221,6 +222,7 @@ Public Class Form1
 
         If OS = "Microsoft Windows NT 6" Then
             myOS = "win 7"
+            mybrowser = "Internet Explorer"
             mybrowser = getDefaultBrowser()
             mybrowserName = mybrowser
         Else
@@ -252,7 +254,7 @@ Public Class Form1
     ''' <summary>
     ''' Returns the default value of the HKLM client key named by the user's choice. If either key
     ''' is missing, OpenSubKey returns Nothing and the exception reaches the caller's On Error
-    ''' Resume Next, which leaves mybrowser unchanged.
+    ''' Resume Next, which leaves mybrowser at Internet Explorer.
     ''' </summary>
     Private Function getDefaultBrowser() As String
         Dim browser As String = String.Empty
