@@ -28,12 +28,12 @@ Partial Class Form1
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ComputerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ControlPanelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.PersonalFolderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DocumentsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PicturesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MusicToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MyBrowserMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.GoogleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripFacebook = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripTwitter = New System.Windows.Forms.ToolStripMenuItem
         Me.PapaTmenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -61,7 +61,7 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ComputerToolStripMenuItem, Me.ControlPanelToolStripMenuItem, Me.ToolStripMenuItem3, Me.DocumentsToolStripMenuItem, Me.PicturesToolStripMenuItem, Me.ToolStripMenuItem2, Me.MyBrowserMenuItem, Me.ToolStripMenuItem1, Me.ToolStripFacebook, Me.ToolStripTwitter, Me.PapaTmenuItem, Me.ToolStripSeparator3, Me.MyNotesToolStripMenuItem, Me.ToolStripSeparator2, Me.HideMenuItem, Me.ExitProgramToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ComputerToolStripMenuItem, Me.ControlPanelToolStripMenuItem, Me.PersonalFolderToolStripMenuItem, Me.DocumentsToolStripMenuItem, Me.PicturesToolStripMenuItem, Me.MusicToolStripMenuItem, Me.MyBrowserMenuItem, Me.GoogleToolStripMenuItem, Me.ToolStripFacebook, Me.ToolStripTwitter, Me.PapaTmenuItem, Me.ToolStripSeparator3, Me.MyNotesToolStripMenuItem, Me.ToolStripSeparator2, Me.HideMenuItem, Me.ExitProgramToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(180, 346)
         '
@@ -77,11 +77,11 @@ Partial Class Form1
         Me.ControlPanelToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
         Me.ControlPanelToolStripMenuItem.Text = "Control Panel"
         '
-        'ToolStripMenuItem3
+        'PersonalFolderToolStripMenuItem
         '
-        Me.ToolStripMenuItem3.Name = "ToolStripMenuItem3"
-        Me.ToolStripMenuItem3.Size = New System.Drawing.Size(179, 22)
-        Me.ToolStripMenuItem3.Text = "My Personal Folder"
+        Me.PersonalFolderToolStripMenuItem.Name = "PersonalFolderToolStripMenuItem"
+        Me.PersonalFolderToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
+        Me.PersonalFolderToolStripMenuItem.Text = "My Personal Folder"
         '
         'DocumentsToolStripMenuItem
         '
@@ -95,11 +95,11 @@ Partial Class Form1
         Me.PicturesToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
         Me.PicturesToolStripMenuItem.Text = "Pictures"
         '
-        'ToolStripMenuItem2
+        'MusicToolStripMenuItem
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(179, 22)
-        Me.ToolStripMenuItem2.Text = "Music"
+        Me.MusicToolStripMenuItem.Name = "MusicToolStripMenuItem"
+        Me.MusicToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
+        Me.MusicToolStripMenuItem.Text = "Music"
         '
         'MyBrowserMenuItem
         '
@@ -107,11 +107,11 @@ Partial Class Form1
         Me.MyBrowserMenuItem.Size = New System.Drawing.Size(179, 22)
         Me.MyBrowserMenuItem.Text = "My Browser"
         '
-        'ToolStripMenuItem1
+        'GoogleToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(179, 22)
-        Me.ToolStripMenuItem1.Text = "Google"
+        Me.GoogleToolStripMenuItem.Name = "GoogleToolStripMenuItem"
+        Me.GoogleToolStripMenuItem.Size = New System.Drawing.Size(179, 22)
+        Me.GoogleToolStripMenuItem.Text = "Google"
         '
         'ToolStripFacebook
         '
@@ -208,8 +208,8 @@ Partial Class Form1
     Friend WithEvents MyBrowserMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MyNotesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitProgramToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MusicToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GoogleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents ToolStripFacebook As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripTwitter As System.Windows.Forms.ToolStripMenuItem
@@ -218,7 +218,7 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents lblText As System.Windows.Forms.Label
-    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PersonalFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 
 End Class

@@ -58,7 +58,7 @@ Public Class Form1
         Me.Left = 0.6 * My.Computer.Screen.Bounds.Width
         Me.Top = 0.2 * My.Computer.Screen.Bounds.Height
 
-        ToolStripMenuItem3.Text = UserName
+        PersonalFolderToolStripMenuItem.Text = UserName
 
         Form5.Left = Me.Left
         ' Form5 sits 1.5 icon heights above the icon. With a 65-pixel height that is 97.5 pixels
@@ -166,7 +166,7 @@ Public Class Form1
         Speak("control panel")
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub PersonalFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PersonalFolderToolStripMenuItem.Click
         System.Diagnostics.Process.Start(UserPath)
         Speak(UserName)
     End Sub
@@ -181,7 +181,7 @@ Public Class Form1
         Speak("pictures")
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub MusicToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MusicToolStripMenuItem.Click
         System.Diagnostics.Process.Start(MusicPath)
         Speak("music")
 
@@ -271,7 +271,7 @@ Public Class Form1
     End Function
 
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub GoogleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GoogleToolStripMenuItem.Click
         System.Diagnostics.Process.Start("http://www.google.com")
         Speak("google")
     End Sub

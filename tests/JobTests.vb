@@ -39,7 +39,7 @@ Public Class JobTests
         Dim bounds = Screen.PrimaryScreen.Bounds
         Assert.Equal(CInt(0.6 * bounds.Width), icon.Left)
         Assert.Equal(CInt(0.2 * bounds.Height), icon.Top)
-        Assert.Equal(Environment.UserName, Item("ToolStripMenuItem3").Text)
+        Assert.Equal(Environment.UserName, Item("PersonalFolderToolStripMenuItem").Text)
         Assert.Equal("Exit Start Program", Item("ExitProgramToolStripMenuItem").Text)
         Dim form5 = Application.OpenForms.OfType(Of Start.Form5)().Single()
         Assert.True(form5.Visible)
