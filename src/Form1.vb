@@ -37,12 +37,12 @@ Public Class Form1
     ''' SpVoice.Speak called with no flags returns only when speech ends. The DoEvents call lets
     ''' pending repaints finish before the UI thread blocks.
     ''' </summary>
-    Public Sub Speak(xxx As String)
+    Public Sub Speak(text As String)
         ' Respelled so the synthesizer says it as intended. The comparison ignores case, so the
         ' name that getMyBrowser sets is also caught.
-        If LCase(xxx) = "mozilla firefox" Then xxx = "mow zilla firefox"
+        If LCase(text) = "mozilla firefox" Then text = "mow zilla firefox"
         Application.DoEvents()
-        SAPI.speak(xxx)
+        SAPI.speak(text)
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
