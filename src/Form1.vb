@@ -97,8 +97,8 @@ Public Class Form1
         ' Presses the left Windows key with a second key, then releases the two keys. The icon
         ' hides first, and PictureBox1_DoubleClick shows it again afterwards.
         keybd_event(VK_LWIN, 0, 0, 0)
-        keybd_event(77, 0, 0, 0)
-        keybd_event(77, 0, KEYEVENTF_KEYUP, 0)
+        keybd_event(Keys.M, 0, 0, 0)
+        keybd_event(Keys.M, 0, KEYEVENTF_KEYUP, 0)
         keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0)
     End Sub
 
@@ -162,7 +162,7 @@ Public Class Form1
     End Sub
 
     Private Sub ControlPanelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlPanelToolStripMenuItem.Click
-        rc = Shell("control.exe", 1)
+        rc = Shell("control.exe", AppWinStyle.NormalFocus)
         Speak("control panel")
     End Sub
 
@@ -231,7 +231,7 @@ Public Class Form1
             ' For the command "C:\Program Files\Mozilla Firefox\firefox.exe" -osint -url "%1",
             ' this keeps the quoted path up to the closing quote. The next two lines then reduce
             ' it to firefox.exe.
-            mybrowser = Strings.Left(mybrowser, InStr(2, mybrowser, Chr(34)))
+            mybrowser = Strings.Left(mybrowser, InStr(2, mybrowser, ControlChars.Quote))
             mybrowserName = Strings.Right(mybrowser, Len(mybrowser) - InStrRev(mybrowser, "\"))
             mybrowserName = Mid(mybrowserName, 1, Len(mybrowserName) - 1)
 
@@ -289,7 +289,7 @@ Public Class Form1
         End If
 
         filePath = DocumentsPath & "\Start\myNotes.txt"
-        Shell("notepad.exe " & filePath, 1)
+        Shell("notepad.exe " & filePath, AppWinStyle.NormalFocus)
 
         Speak("my notes")
     End Sub
