@@ -1,4 +1,4 @@
-' One test a job of ../shared/JOBS.md, through Form1 as the program makes and loads it. Speak's
+' One test a job of the launcher, through Form1 as the program makes and loads it. Speak's
 ' stand-in writes each announcement as a line to standard output, which the tests read.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
